@@ -19,7 +19,9 @@ database() {
         su postgres -c "psql -c \"CREATE ROLE theatre LOGIN PASSWORD 'theatre'\""
     su postgres -c "psql -tAc \"SELECT 1 FROM pg_database WHERE datname = 'theatre'\"" | grep -q 1 ||
         su postgres -c "createdb -O theatre theatre"
-    PGPASSWORD=theatre psql -q -h 127.0.0.1 -U theatre -d theatre -v ON_ERROR_STOP=1 -f db/Theatre.sql
+    # The schema and seed are loaded into a new database; db/Theatre.sql loaded again resets it.
+    PGPASSWORD=theatre psql -tAc "SELECT to_regclass('doctor') IS NOT NULL" -h 127.0.0.1 -U theatre -d theatre | grep -q t ||
+        PGPASSWORD=theatre psql -q -h 127.0.0.1 -U theatre -d theatre -v ON_ERROR_STOP=1 -f db/Theatre.sql
 }
 
 stop() {
