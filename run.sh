@@ -7,6 +7,7 @@ ROOT=$(pwd)
 install() {
     apt-get update -q
     DEBIAN_FRONTEND=noninteractive apt-get install -y -q mono-complete mono-fastcgi-server4 nginx postgresql chromium chromium-driver
+    npm ci --no-audit --no-fund
 }
 
 build() {

@@ -114,6 +114,27 @@ Public Class Screen
         Next
     End Sub
 
+    ''' <summary>Types into a list header's picker and returns the suggestions it shows.</summary>
+    Public Function Suggestions(textBoxId As String, text As String) As List(Of String)
+        BySuffix("_" & textBoxId).SendKeys(text)
+        Dim menu As IWebElement = Wait().Until(Function(d) d.FindElements(By.CssSelector("ul.ui-autocomplete")).FirstOrDefault(Function(e) e.Displayed))
+        Return menu.FindElements(By.TagName("li")).Select(Function(e) e.Text).ToList()
+    End Function
+
+    Public Sub Choose(suggestion As String)
+        Driver.FindElements(By.CssSelector("ul.ui-autocomplete li")).First(Function(e) e.Displayed AndAlso e.Text = suggestion).Click()
+    End Sub
+
+    ''' <summary>The open dialog's title and text, once one is open.</summary>
+    Public Function Dialog() As String
+        Dim shown As IWebElement = Wait().Until(Function(d) d.FindElements(By.CssSelector(".ui-dialog")).FirstOrDefault(Function(e) e.Displayed))
+        Return shown.FindElement(By.CssSelector(".ui-dialog-title")).Text & ": " & shown.FindElement(By.CssSelector(".ui-dialog-content")).Text
+    End Function
+
+    Public Function DialogButton(text As String) As IWebElement
+        Return Driver.FindElements(By.CssSelector(".ui-dialog-buttonpane button")).First(Function(e) e.Displayed AndAlso e.Text = text)
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Driver.Quit()
     End Sub

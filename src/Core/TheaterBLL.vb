@@ -13,9 +13,12 @@ Namespace Cylaza.Sysatro.CAS.Core
             Return connection
         End Function
 
-        Private Shared Function Query(ByVal sql As String, ByVal tbSlNo As Integer) As DataTable
+        ''' <summary>The rows the query selects; its parameters come as name, value pairs.</summary>
+        Private Shared Function Query(ByVal sql As String, ByVal ParamArray parameters As Object()) As DataTable
             Using connection As NpgsqlConnection = OpenConnection(), adapter As New NpgsqlDataAdapter(sql, connection)
-                adapter.SelectCommand.Parameters.AddWithValue("tbslno", tbSlNo)
+                For i As Integer = 0 To parameters.Length - 1 Step 2
+                    adapter.SelectCommand.Parameters.AddWithValue(CStr(parameters(i)), parameters(i + 1))
+                Next
                 Dim table As New DataTable
                 adapter.Fill(table)
                 Return table
@@ -29,7 +32,7 @@ Namespace Cylaza.Sysatro.CAS.Core
                          "1 AS ""Saved"", 0 AS ""Removed"" " &
                          "FROM theatre_resource_assignment a LEFT JOIN doctor d ON d.do_code = a.do_code " &
                          "LEFT JOIN nurse n ON n.nr_slno = a.nr_slno " &
-                         "WHERE a.tb_slno = @tbslno ORDER BY a.tbc_type, a.priority", tbSlNo)
+                         "WHERE a.tb_slno = @tbslno ORDER BY a.tbc_type, a.priority", "tbslno", tbSlNo)
         End Function
 
         ''' <summary>The surgeons (SR) and anaesthesiologists (AN) of the booking's surgery request, not yet saved.</summary>
@@ -39,7 +42,27 @@ Namespace Cylaza.Sysatro.CAS.Core
                          "0 AS ""Saved"", 0 AS ""Removed"" " &
                          "FROM theatre_booking b JOIN surgery_request_resource r ON r.sr_slno = b.sr_slno " &
                          "JOIN doctor d ON d.do_code = r.do_code " &
-                         "WHERE b.tb_slno = @tbslno ORDER BY r.tbc_type, r.priority", tbSlNo)
+                         "WHERE b.tb_slno = @tbslno ORDER BY r.tbc_type, r.priority", "tbslno", tbSlNo)
+        End Function
+
+        ''' <summary>The doctors whose names contain the text: code, name, speciality.</summary>
+        Public Function GetDoctorsByName(ByVal name As String) As DataTable
+            Return Query("SELECT do_code AS code, doc_name AS name, speciality FROM doctor " &
+                         "WHERE strpos(lower(doc_name), lower(@name)) > 0 ORDER BY doc_name", "name", If(name, ""))
+        End Function
+
+        ''' <summary>The nurses whose names contain the text: code, name.</summary>
+        Public Function GetNursesByName(ByVal name As String) As DataTable
+            Return Query("SELECT nr_slno AS code, nr_name AS name FROM nurse " &
+                         "WHERE strpos(lower(nr_name), lower(@name)) > 0 ORDER BY nr_name", "name", If(name, ""))
+        End Function
+
+        ''' <summary>The doctor's assignments to other bookings on the booking's surgery day.</summary>
+        Public Function GetDoctorAssignmentsOnSurgeryDay(ByVal tbSlNo As Integer, ByVal doCode As String) As DataTable
+            Return Query("SELECT o.tb_slno, a.tbc_type, to_char(o.surgery_date, 'DD-Mon-YYYY') AS surgery_date, d.doc_name " &
+                         "FROM theatre_booking b JOIN theatre_booking o ON o.surgery_date = b.surgery_date AND o.tb_slno <> b.tb_slno " &
+                         "JOIN theatre_resource_assignment a ON a.tb_slno = o.tb_slno JOIN doctor d ON d.do_code = a.do_code " &
+                         "WHERE b.tb_slno = @tbslno AND a.do_code = @docode ORDER BY o.tb_slno, a.tbc_type", "tbslno", tbSlNo, "docode", If(doCode, ""))
         End Function
 
         ''' <summary>

@@ -1,0 +1,68 @@
+''' <summary>The page's script in the browser: pickers, availability popup, messages and the delete confirmation.</summary>
+Public Class PageScriptTests
+    Implements IDisposable
+
+    Private ReadOnly screen As New Screen()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        screen.Dispose()
+    End Sub
+
+    Private Function DeleteButton(name As String) As IWebElement
+        Return screen.Driver.FindElement(By.XPath("//tr[td/span[text()='" & name & "']]//input[@type='image']"))
+    End Function
+
+    <Theory>
+    <InlineData("txtSurgeon", "ar", "Sara Thomas (Anaesthesiology)", "imgAddSurgeon", "lblSurgeonName", "Sara Thomas")>
+    <InlineData("txtScrubNurses", "e", "Celine Varghese", "imgScrubNurse", "lblSrubNurseName", "Celine Varghese")>
+    Public Sub J3_PickerSuggestsUnlistedNamesAndTheChosenOneIsAdded(textBox As String, typed As String, suggestion As String,
+                                                                    addButton As String, label As String, name As String)
+        screen.Open(101)
+        Assert.Equal({suggestion}, screen.Suggestions(textBox, typed))
+        screen.Choose(suggestion)
+        screen.ClickAndWait(screen.BySuffix(addButton))
+        Assert.Contains(name, screen.Listed(label))
+    End Sub
+
+    <Fact>
+    Public Sub J4_ChoosingADoctorShowsTheirOtherAssignmentsThatDay()
+        screen.Open(104)
+        screen.Choose(screen.Suggestions("txtSurgeon", "Rav").Single())
+        Assert.Matches("^Availability: Ravi Menon is assigned to other bookings .*\n.*\n105 22-Dec-2026 Surgeon$", screen.Dialog())
+        screen.DialogButton("OK").Click()
+        screen.Choose(screen.Suggestions("txtAnesthesiologist", "Pri").Single())
+        Assert.Equal("Availability: No other assignments on the day of this surgery.", screen.Dialog())
+    End Sub
+
+    <Fact>
+    Public Sub J5_RefusedAddShowsItsWarning()
+        screen.Open(101)
+        screen.ClickAndWait(screen.BySuffix("imgAddSurgeon"))
+        Assert.Equal("Warning: Surgeon Name Cannot be Blank", screen.Dialog())
+    End Sub
+
+    <Fact>
+    Public Sub J9_ApprovedSurgeonIsRemovedOnlyAfterYes()
+        screen.Open(101)
+        screen.ClickAndWait(DeleteButton("Arun Kumar"))
+        Assert.StartsWith("Surgeon, booking 101: Arun Kumar", screen.Dialog())
+        screen.DialogButton("No").Click()
+        Assert.Contains("Arun Kumar", screen.Listed("lblSurgeonName"))
+        screen.ClickAndWait(DeleteButton("Arun Kumar"))
+        screen.ClickAndWait(screen.DialogButton("Yes"))
+        Assert.Equal({"Meera Nair"}, screen.Listed("lblSurgeonName"))
+    End Sub
+
+    <Fact>
+    Public Sub J12_SaveShowsItsOutcome()
+        screen.Open(101)
+        Call New OpenQA.Selenium.Support.UI.SelectElement(screen.Driver.FindElement(By.CssSelector("select[id*='_DdlSurPriority']"))).SelectByValue("NONE")
+        screen.ClickAndWait(screen.Driver.FindElement(By.Id("btnSave")))
+        Assert.Equal("Warning: Please select chief surgeon", screen.Dialog())
+        screen.DialogButton("OK").Click()
+        Call New OpenQA.Selenium.Support.UI.SelectElement(screen.Driver.FindElement(By.CssSelector("select[id*='_DdlSurPriority']"))).SelectByValue("CHEIFSURG")
+        screen.ClickAndWait(screen.Driver.FindElement(By.Id("btnSave")))
+        Assert.Equal("Info: Data Saved Successfully", screen.Dialog())
+    End Sub
+
+End Class
