@@ -51,7 +51,7 @@ Public Class ScreenTests
         Assert.False(save.Enabled)
         Dim before As List(Of String) = Screen.StoredRows(103)
         screen.ClickAndWait(Row("Arun Kumar").FindElement(By.CssSelector("[id*='_imgCloseSurgeon']")))
-        screen.Driver.ExecuteScript("document.getElementById('btnSave').disabled = false;")
+        screen.Driver.ExecuteScript("var save = document.getElementById('btnSave'); save.disabled = false; save.className = '';")
         ClickSave()
         Assert.Equal(before, Screen.StoredRows(103))
     End Sub
@@ -77,6 +77,7 @@ Public Class ScreenTests
         Dim before As List(Of String) = screen.Listed(label)
         screen.ClickAndWait(screen.BySuffix(addButton))
         Assert.Equal({"Warning: " & kind & " Name Cannot be Blank"}, screen.Messages())
+        screen.DialogButton("OK").Click()
 
         screen.Pick(textBox, newName, codeField, newCode)
         screen.ClickAndWait(screen.BySuffix(addButton))
