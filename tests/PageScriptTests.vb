@@ -1,16 +1,6 @@
 ''' <summary>The page's script in the browser: pickers, availability popup, messages and the delete confirmation.</summary>
 Public Class PageScriptTests
-    Implements IDisposable
-
-    Private ReadOnly screen As New Screen()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        screen.Dispose()
-    End Sub
-
-    Private Function DeleteButton(name As String) As IWebElement
-        Return screen.Driver.FindElement(By.XPath("//tr[td/span[text()='" & name & "']]//input[@type='image']"))
-    End Function
+    Inherits ScreenTest
 
     <Theory>
     <InlineData("txtSurgeon", "ar", "Sara Thomas (Anaesthesiology)", "imgAddSurgeon", "lblSurgeonName", "Sara Thomas")>
@@ -56,12 +46,12 @@ Public Class PageScriptTests
     <Fact>
     Public Sub J12_SaveShowsItsOutcome()
         screen.Open(101)
-        Call New OpenQA.Selenium.Support.UI.SelectElement(screen.Driver.FindElement(By.CssSelector("select[id*='_DdlSurPriority']"))).SelectByValue("NONE")
-        screen.ClickAndWait(screen.Driver.FindElement(By.Id("btnSave")))
+        Role("Arun Kumar").SelectByValue("NONE")
+        ClickSave()
         Assert.Equal("Warning: Please select chief surgeon", screen.Dialog())
         screen.DialogButton("OK").Click()
-        Call New OpenQA.Selenium.Support.UI.SelectElement(screen.Driver.FindElement(By.CssSelector("select[id*='_DdlSurPriority']"))).SelectByValue("CHEIFSURG")
-        screen.ClickAndWait(screen.Driver.FindElement(By.Id("btnSave")))
+        Role("Arun Kumar").SelectByValue("CHEIFSURG")
+        ClickSave()
         Assert.Equal("Info: Data Saved Successfully", screen.Dialog())
     End Sub
 

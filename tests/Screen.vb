@@ -140,3 +140,32 @@ Public Class Screen
     End Sub
 
 End Class
+
+''' <summary>A test of the screen: each test has its own browser over a fresh seed database.</summary>
+Public MustInherit Class ScreenTest
+    Implements IDisposable
+
+    Protected ReadOnly screen As New Screen()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        screen.Dispose()
+    End Sub
+
+    ''' <summary>The list row that shows the name.</summary>
+    Protected Function Row(name As String) As IWebElement
+        Return screen.Driver.FindElement(By.XPath("//tr[td/span[text()='" & name & "']]"))
+    End Function
+
+    Protected Function Role(name As String) As SelectElement
+        Return New SelectElement(Row(name).FindElement(By.TagName("select")))
+    End Function
+
+    Protected Function DeleteButton(name As String) As IWebElement
+        Return Row(name).FindElement(By.CssSelector("input[type='image']"))
+    End Function
+
+    Protected Sub ClickSave()
+        screen.ClickAndWait(screen.Driver.FindElement(By.Id("btnSave")))
+    End Sub
+
+End Class

@@ -1,27 +1,8 @@
 Imports System.IO
-Imports OpenQA.Selenium.Support.UI
 
 ''' <summary>The jobs of the Resource Assignments screen, run in the browser against the running site.</summary>
 Public Class ScreenTests
-    Implements IDisposable
-
-    Private ReadOnly screen As New Screen()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        screen.Dispose()
-    End Sub
-
-    Private Function Row(name As String) As IWebElement
-        Return screen.Driver.FindElement(By.XPath("//tr[td/span[text()='" & name & "']]"))
-    End Function
-
-    Private Function Role(name As String) As SelectElement
-        Return New SelectElement(Row(name).FindElement(By.TagName("select")))
-    End Function
-
-    Private Sub ClickSave()
-        screen.ClickAndWait(screen.Driver.FindElement(By.Id("btnSave")))
-    End Sub
+    Inherits ScreenTest
 
     <Fact>
     Public Sub J1_SavedBookingShowsItsAssignmentsInTheFourLists()
@@ -50,7 +31,7 @@ Public Class ScreenTests
         Dim save As IWebElement = screen.Driver.FindElement(By.Id("btnSave"))
         Assert.False(save.Enabled)
         Dim before As List(Of String) = Screen.StoredRows(103)
-        screen.ClickAndWait(Row("Arun Kumar").FindElement(By.CssSelector("[id*='_imgCloseSurgeon']")))
+        screen.ClickAndWait(DeleteButton("Arun Kumar"))
         screen.Driver.ExecuteScript("var save = document.getElementById('btnSave'); save.disabled = false; save.className = '';")
         ClickSave()
         Assert.Equal(before, Screen.StoredRows(103))
@@ -99,9 +80,9 @@ Public Class ScreenTests
         screen.Pick(textBox, newName, codeField, newCode)
         screen.ClickAndWait(screen.BySuffix(addButton))
         Assert.Contains(newName, screen.Listed(label))
-        screen.ClickAndWait(Row(savedName).FindElement(By.CssSelector("input[type='image']")))
+        screen.ClickAndWait(DeleteButton(savedName))
         Assert.DoesNotContain(savedName, screen.Listed(label))
-        screen.ClickAndWait(Row(newName).FindElement(By.CssSelector("input[type='image']")))
+        screen.ClickAndWait(DeleteButton(newName))
         Assert.DoesNotContain(newName, screen.Listed(label))
     End Sub
 
@@ -126,7 +107,7 @@ Public Class ScreenTests
     <Fact>
     Public Sub J12_SaveDeletesRemovedRowsUpdatesRolesAndAddsNewOnes()
         screen.Open(101, userCode:="U042")
-        screen.ClickAndWait(Row("Meera Nair").FindElement(By.CssSelector("input[type='image']")))
+        screen.ClickAndWait(DeleteButton("Meera Nair"))
         Role("John Mathew").SelectByValue("SECONDANAS")
         screen.Pick("txtScrubNurses", "Celine Varghese", "hdnScrubNurseSlNo", "3")
         screen.ClickAndWait(screen.BySuffix("imgScrubNurse"))
