@@ -109,21 +109,13 @@ Namespace Cylaza.Sysatro.CAS.Core
 
         ''' <summary>"Y" when the doctor has approved the booking's surgery, else "N".</summary>
         Public Function GetDoctorApprovedStatus(ByVal tbSlNo As Integer, ByVal doCode As String, ByVal resourceType As String) As String
-            Using connection As NpgsqlConnection = OpenConnection(), command As New NpgsqlCommand(
-                "SELECT COUNT(*) FROM surgery_approval WHERE tb_slno = @tbslno AND do_code = @docode AND tbc_type = @type AND approved_status = 'Y'", connection)
-                command.Parameters.AddWithValue("tbslno", tbSlNo)
-                command.Parameters.AddWithValue("docode", doCode)
-                command.Parameters.AddWithValue("type", resourceType)
-                Return If(CLng(command.ExecuteScalar()) > 0, "Y", "N")
-            End Using
+            Dim approvals As DataTable = Query("SELECT 1 FROM surgery_approval WHERE tb_slno = @tbslno AND do_code = @docode AND tbc_type = @type " &
+                                               "AND approved_status = 'Y'", "tbslno", tbSlNo, "docode", doCode, "type", resourceType)
+            Return If(approvals.Rows.Count > 0, "Y", "N")
         End Function
 
         Public Function IsSurgeryCompleted(ByVal tbSlNo As Integer) As Boolean
-            Using connection As NpgsqlConnection = OpenConnection(), command As New NpgsqlCommand(
-                "SELECT COALESCE(bool_or(surgery_completed), FALSE) FROM theatre_booking WHERE tb_slno = @tbslno", connection)
-                command.Parameters.AddWithValue("tbslno", tbSlNo)
-                Return CBool(command.ExecuteScalar())
-            End Using
+            Return Query("SELECT 1 FROM theatre_booking WHERE tb_slno = @tbslno AND surgery_completed", "tbslno", tbSlNo).Rows.Count > 0
         End Function
 
     End Class
