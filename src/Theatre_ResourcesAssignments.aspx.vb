@@ -133,7 +133,7 @@ Partial Class Theatre_ResourcesAssignments
                 ResAssDetail.DocCode = CType(rptResourceSurgeon.Items(RepeaterIndex).FindControl("hdnSurDocCode"), HtmlInputHidden).Value
                 ResAssDetail.NurseSlNo = String.Empty
                 ResAssDetail.ResourcePriority = CType(rptResourceSurgeon.Items(RepeaterIndex).FindControl("DdlSurPriority"), System.Web.UI.WebControls.DropDownList).SelectedValue
-                If CType(rptResourceSurgeon.Items(RepeaterIndex).FindControl("DdlSurPriority"), System.Web.UI.WebControls.DropDownList).SelectedValue = "CHEIFSURG" Then
+                If CType(rptResourceSurgeon.Items(RepeaterIndex).FindControl("DdlSurPriority"), System.Web.UI.WebControls.DropDownList).SelectedValue = "CHEIFSURG" AndAlso CType(rptResourceSurgeon.Items(RepeaterIndex).FindControl("hidSurRemoved"), HtmlInputHidden).Value = 0 Then
                     ChiefSurg = 1
                 End If
                 ResAssDetail.PriorityOrder = CType(rptResourceSurgeon.Items(RepeaterIndex).FindControl("hdnSurPriority"), System.Web.UI.WebControls.HiddenField).Value
@@ -212,6 +212,7 @@ Partial Class Theatre_ResourcesAssignments
             Dim _genFun As New GenFunction
 
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Error','There is an Error')", False)
         End Try
     End Sub
 
@@ -457,7 +458,7 @@ Partial Class Theatre_ResourcesAssignments
                 End If
                 'ADDED TO AVOID DUPLICATION
                 If hdnDocID.Value.IndexOf(resCode) > -1 Then
-                    hdnDocID.Value = hdnDocID.Value.Replace("," + resCode, "")
+                    hdnDocID.Value = System.Text.RegularExpressions.Regex.Replace(hdnDocID.Value, "," + System.Text.RegularExpressions.Regex.Escape(resCode) + "(?=,|$)", "")
                 End If
             Next
             rptItems = Nothing
@@ -516,7 +517,7 @@ Partial Class Theatre_ResourcesAssignments
 
                 'ADDED TO AVOID DUPLICATION
                 If hdnDocID.Value.IndexOf(resCode) > -1 Then
-                    hdnDocID.Value = hdnDocID.Value.Replace("," + resCode, "")
+                    hdnDocID.Value = System.Text.RegularExpressions.Regex.Replace(hdnDocID.Value, "," + System.Text.RegularExpressions.Regex.Escape(resCode) + "(?=,|$)", "")
                 End If
 
             Next
@@ -735,7 +736,7 @@ Partial Class Theatre_ResourcesAssignments
                         End If
 
                         If hdnNurseID.Value.IndexOf(e.CommandArgument) > -1 Then
-                            hdnNurseID.Value = hdnNurseID.Value.Replace("," + e.CommandArgument, "")
+                            hdnNurseID.Value = System.Text.RegularExpressions.Regex.Replace(hdnNurseID.Value, "," + System.Text.RegularExpressions.Regex.Escape(e.CommandArgument) + "(?=,|$)", "")
                         End If
 
                     Next
@@ -854,7 +855,7 @@ Partial Class Theatre_ResourcesAssignments
                         End If
                         'ADDED TO AVOID DUPLICATION
                         If hdnNurseID.Value.IndexOf(e.CommandArgument) > -1 Then
-                            hdnNurseID.Value = hdnNurseID.Value.Replace("," + e.CommandArgument, "")
+                            hdnNurseID.Value = System.Text.RegularExpressions.Regex.Replace(hdnNurseID.Value, "," + System.Text.RegularExpressions.Regex.Escape(e.CommandArgument) + "(?=,|$)", "")
                         End If
 
                     Next

@@ -94,6 +94,14 @@ Public Class ScreenTests
         ClickSave()
         Assert.Equal({"Warning: Please select chief surgeon"}, screen.Messages())
         Assert.Equal(before, Screen.StoredRows(101))
+
+        screen.Open(104, userCode:=Nothing)
+        screen.WatchMessages()
+        before = Screen.StoredRows(104)
+        screen.ClickAndWait(DeleteButton("Meera Nair"))
+        ClickSave()
+        Assert.Equal({"Warning: Please select chief surgeon"}, screen.Messages())
+        Assert.Equal(before, Screen.StoredRows(104))
     End Sub
 
     <Fact>
