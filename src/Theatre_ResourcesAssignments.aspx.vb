@@ -4,7 +4,6 @@ Imports System.Web.UI
 Imports System.Web.UI.HtmlControls
 Imports Cylaza.Sysatro.CAS.Domain
 Imports Cylaza.Sysatro.CAS.Core
-Imports System.Web.HttpContext
 
 Partial Class Theatre_ResourcesAssignments
     Inherits System.Web.UI.Page
@@ -18,8 +17,6 @@ Partial Class Theatre_ResourcesAssignments
 
 
     Private Sub FillRepeater(Optional ByVal DtApList As DataTable = Nothing)
-        Dim _Theatre As New TheaterBLL
-
         Try
             _DtList.Columns.Add("DO_CODE")
             _DtList.Columns.Add("DOC_NAME")
@@ -37,15 +34,11 @@ Partial Class Theatre_ResourcesAssignments
                 rptResourceSurgeon.DataBind()
             End If
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
 
     Private Sub FillRepeaterAnesthesiologist(Optional ByVal DtApListAns As DataTable = Nothing)
-        Dim _Theatre As New TheaterBLL
-
         Try
             _DtListAns.Columns.Add("DO_CODE")
             _DtListAns.Columns.Add("DOC_NAME")
@@ -63,15 +56,11 @@ Partial Class Theatre_ResourcesAssignments
                 rptAnesthesiologist.DataBind()
             End If
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
 
     Private Sub FillRepeaterScrubNurses(Optional ByVal DtApListScrubNr As DataTable = Nothing)
-        Dim _Theatre As New TheaterBLL
-
         Try
             _DtListScrubNr.Columns.Add("nr_slno")
             _DtListScrubNr.Columns.Add("nr_name")
@@ -87,14 +76,10 @@ Partial Class Theatre_ResourcesAssignments
                 rptScrubNurses.DataBind()
             End If
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
     Private Sub FillRepeaterCirculatoryNurses(Optional ByVal DtApListCirNr As DataTable = Nothing)
-        Dim _Theatre As New TheaterBLL
-
         Try
             _DtListCirNr.Columns.Add("nr_slno")
             _DtListCirNr.Columns.Add("nr_name")
@@ -110,8 +95,6 @@ Partial Class Theatre_ResourcesAssignments
                 rptCirculatoryNurses.DataBind()
             End If
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
@@ -119,8 +102,6 @@ Partial Class Theatre_ResourcesAssignments
     Private Sub SaveResourcesAssignments()
         Dim ChiefSurg As Integer = 0
 
-        Dim _theatre As TheaterBLL
-        _theatre = New TheaterBLL
 
         Dim DtList As List(Of ResourcesAssignmentDto) = New List(Of ResourcesAssignmentDto)
         Try
@@ -209,8 +190,6 @@ Partial Class Theatre_ResourcesAssignments
 
 
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
             _genFun.RunScript(Me, "ShowError('Error','There is an Error')", False)
         End Try
@@ -311,8 +290,6 @@ Partial Class Theatre_ResourcesAssignments
         _genFun.RunScript(Me, "DrawPicker();", False)
         Dim DtListTmp As New DataTable
         Dim row As DataRow
-        Dim rowcount As Int32 = 0
-        Dim SlNo As String = ""
 
         hdnResCode.Value = String.Empty
 
@@ -329,8 +306,7 @@ Partial Class Theatre_ResourcesAssignments
             Select Case e.CommandName
                 Case "AddSurgeon"
 
-                    Dim rptItems As New Repeater
-                    Dim ddl As New DropDownList
+                    Dim rptItems As Repeater
                     Dim obj As Control = rptResourceSurgeon.Controls(0).Controls(0)
 
                     If (CType(obj.FindControl("hdnSurCode"), HtmlInputHidden).Value = "") Then
@@ -408,8 +384,6 @@ Partial Class Theatre_ResourcesAssignments
 
             End Select
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
 
@@ -419,7 +393,6 @@ Partial Class Theatre_ResourcesAssignments
 
         Dim DtListTmp As New DataTable
         Dim row As DataRow
-        Dim SlNo As String = ""
         Try
             DtListTmp.Columns.Add("DO_CODE")
             DtListTmp.Columns.Add("DOC_NAME")
@@ -452,7 +425,6 @@ Partial Class Theatre_ResourcesAssignments
                     End If
 
                     row.Item("Saved") = CType(rptItems.Items(RepeaterIndex).FindControl("hidSurSaved"), HtmlInputHidden).Value
-                    SlNo = row("DO_CODE")
                     DtListTmp.Rows.Add(row)
 
                 End If
@@ -467,8 +439,6 @@ Partial Class Theatre_ResourcesAssignments
             rptResourceSurgeon.DataSource = DtListTmp
             rptResourceSurgeon.DataBind()
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
@@ -477,7 +447,6 @@ Partial Class Theatre_ResourcesAssignments
 
         Dim DtListTmp As New DataTable
         Dim row As DataRow
-        Dim SlNo As String = ""
         Try
             DtListTmp.Columns.Add("DO_CODE")
             DtListTmp.Columns.Add("DOC_NAME")
@@ -510,7 +479,6 @@ Partial Class Theatre_ResourcesAssignments
                     End If
 
                     row.Item("Saved") = CType(rptItems.Items(RepeaterIndex).FindControl("hidAnsSaved"), HtmlInputHidden).Value
-                    SlNo = row("DO_CODE")
                     DtListTmp.Rows.Add(row)
 
                 End If
@@ -530,8 +498,6 @@ Partial Class Theatre_ResourcesAssignments
             rptAnesthesiologist.DataSource = DtListTmp
             rptAnesthesiologist.DataBind()
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
@@ -546,8 +512,6 @@ Partial Class Theatre_ResourcesAssignments
 
         Try
 
-            Dim rowcount As Int32 = 0
-            Dim SlNo As String = ""
             Dim row As DataRow
             DtListTmp.Columns.Add("DO_CODE")
             DtListTmp.Columns.Add("DOC_NAME")
@@ -559,7 +523,7 @@ Partial Class Theatre_ResourcesAssignments
             DtListTmp.CaseSensitive = True
             Select Case e.CommandName
                 Case "AddAns"
-                    Dim rptItemsAns As New Repeater
+                    Dim rptItemsAns As Repeater
                     Dim obj As Control = rptAnesthesiologist.Controls(0).Controls(0)
                     If CType(obj.FindControl("hdnAnsCode"), HtmlInputHidden).Value = "" Then
                         _genFun.RunScript(Me, "ShowError('Warning','Anesthesiologist Name Cannot be Blank');", False)
@@ -629,8 +593,6 @@ Partial Class Theatre_ResourcesAssignments
 
             End Select
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
@@ -639,10 +601,7 @@ Partial Class Theatre_ResourcesAssignments
     Protected Sub rptScrubNurses_ItemCommand(ByVal source As Object, ByVal e As System.Web.UI.WebControls.RepeaterCommandEventArgs) Handles rptScrubNurses.ItemCommand
         _genFun.RunScript(Me, "DrawPicker();", False)
         Dim DtListTmp As New DataTable
-        Dim RepeaterIndexList As New ArrayList
         Dim row As DataRow
-        Dim rowcount As Int32 = 0
-        Dim SlNo As String = ""
 
         Try
             DtListTmp.Columns.Add("nr_slno")
@@ -731,7 +690,6 @@ Partial Class Theatre_ResourcesAssignments
                             End If
 
                             row.Item("Saved") = CType(rptItems.Items(RepeaterIndex).FindControl("hidScrubNrSaved"), HtmlInputHidden).Value
-                            SlNo = row("nr_slno")
                             DtListTmp.Rows.Add(row)
                         End If
 
@@ -748,8 +706,6 @@ Partial Class Theatre_ResourcesAssignments
             rptScrubNurses.DataSource = DtListTmp
             rptScrubNurses.DataBind()
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
@@ -757,10 +713,7 @@ Partial Class Theatre_ResourcesAssignments
     Protected Sub rptCirculatoryNurses_ItemCommand(ByVal source As Object, ByVal e As System.Web.UI.WebControls.RepeaterCommandEventArgs) Handles rptCirculatoryNurses.ItemCommand
         _genFun.RunScript(Me, "DrawPicker();", False)
         Dim DtListTmp As New DataTable
-        Dim RepeaterIndexList As New ArrayList
         Dim row As DataRow
-        Dim rowcount As Int32 = 0
-        Dim SlNo As String = ""
 
         Try
 
@@ -849,7 +802,6 @@ Partial Class Theatre_ResourcesAssignments
                             End If
 
                             row.Item("Saved") = CType(rptItems.Items(RepeaterIndex).FindControl("hidCirNrSaved"), HtmlInputHidden).Value
-                            SlNo = row("nr_slno")
                             DtListTmp.Rows.Add(row)
 
                         End If
@@ -869,8 +821,6 @@ Partial Class Theatre_ResourcesAssignments
             rptCirculatoryNurses.DataSource = DtListTmp
             rptCirculatoryNurses.DataBind()
         Catch ex As Exception
-            Dim _genFun As New GenFunction
-
             _genFun.AddToLogFile(("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message + " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl), ex, "", "")
         End Try
     End Sub
