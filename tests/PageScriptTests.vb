@@ -5,7 +5,7 @@ Public Class PageScriptTests
     <Theory>
     <InlineData("txtSurgeon", "ar", "Sara Thomas (Anaesthesiology)", "imgAddSurgeon", "lblSurgeonName", "Sara Thomas")>
     <InlineData("txtScrubNurses", "e", "Celine Varghese", "imgScrubNurse", "lblSrubNurseName", "Celine Varghese")>
-    Public Sub J3_PickerSuggestsUnlistedNamesAndTheChosenOneIsAdded(textBox As String, typed As String, suggestion As String,
+    Public Sub PickerSuggestsUnlistedNamesAndTheChosenOneIsAdded(textBox As String, typed As String, suggestion As String,
                                                                     addButton As String, label As String, name As String)
         screen.Open(101)
         Assert.Equal({suggestion}, screen.Suggestions(textBox, typed))
@@ -15,7 +15,7 @@ Public Class PageScriptTests
     End Sub
 
     <Fact>
-    Public Sub J4_ChoosingADoctorShowsTheirOtherAssignmentsThatDay()
+    Public Sub ChoosingADoctorShowsTheirOtherAssignmentsThatDay()
         screen.Open(104)
         screen.Choose(screen.Suggestions("txtSurgeon", "Rav").Single())
         Assert.Matches("^Availability: Ravi Menon is assigned to other bookings .*\n.*\n105 22-Dec-2026 Surgeon$", screen.Dialog())
@@ -25,14 +25,14 @@ Public Class PageScriptTests
     End Sub
 
     <Fact>
-    Public Sub J5_RefusedAddShowsItsWarning()
+    Public Sub RefusedAddShowsItsWarning()
         screen.Open(101)
         screen.ClickAndWait(screen.BySuffix("imgAddSurgeon"))
         Assert.Equal("Warning: Surgeon Name Cannot be Blank", screen.Dialog())
     End Sub
 
     <Fact>
-    Public Sub J9_ApprovedSurgeonIsRemovedOnlyAfterYes()
+    Public Sub ApprovedSurgeonIsRemovedOnlyAfterYes()
         screen.Open(101)
         screen.ClickAndWait(DeleteButton("Arun Kumar"))
         Assert.StartsWith("Surgeon, booking 101: Arun Kumar", screen.Dialog())
@@ -44,7 +44,7 @@ Public Class PageScriptTests
     End Sub
 
     <Fact>
-    Public Sub J12_SaveShowsItsOutcome()
+    Public Sub SaveShowsItsOutcome()
         screen.Open(101)
         Role("Arun Kumar").SelectByValue("NONE")
         ClickSave()

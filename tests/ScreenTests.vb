@@ -5,7 +5,7 @@ Public Class ScreenTests
     Inherits ScreenTest
 
     <Fact>
-    Public Sub J1_SavedBookingShowsItsAssignmentsInTheFourLists()
+    Public Sub SavedBookingShowsItsAssignmentsInTheFourLists()
         screen.Open(101)
         Assert.Equal({"Arun Kumar", "Meera Nair"}, screen.Listed("lblSurgeonName"))
         Assert.Equal({"John Mathew"}, screen.Listed("lblAnsName"))
@@ -16,7 +16,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub J1_BookingWithNothingSavedShowsItsSurgeryRequest()
+    Public Sub BookingWithNothingSavedShowsItsSurgeryRequest()
         screen.Open(102)
         Assert.Equal({"Ravi Menon", "Arun Kumar"}, screen.Listed("lblSurgeonName"))
         Assert.Equal({"Priya Das"}, screen.Listed("lblAnsName"))
@@ -26,7 +26,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub J1_J12_CompletedSurgeryCannotBeSaved()
+    Public Sub CompletedSurgeryCannotBeSaved()
         screen.Open(103)
         Dim save As IWebElement = screen.Driver.FindElement(By.Id("btnSave"))
         Assert.False(save.Enabled)
@@ -38,7 +38,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub J2_NoSignedInUserGoesToTheSignInAndBack()
+    Public Sub NoSignedInUserGoesToTheSignInAndBack()
         screen.Open(101, userCode:=Nothing)
         Assert.Contains("/stubs/SignIn.signin", screen.Driver.Url)
         screen.Driver.FindElement(By.Id("UserCode")).SendKeys("U042")
@@ -52,7 +52,7 @@ Public Class ScreenTests
     <InlineData("txtAnesthesiologist", "hdnAnsCode", "imgAddAns", "lblAnsName", "D004", "Priya Das", "D003", "John Mathew", "Anesthesiologist")>
     <InlineData("txtScrubNurses", "hdnScrubNurseSlNo", "imgScrubNurse", "lblSrubNurseName", "3", "Celine Varghese", "1", "Anna Joseph", "Nurse")>
     <InlineData("txtCirculatoryNurses", "hdnCirNurseSlNo", "imgCirNurse", "lblCirNurseName", "4", "Divya Pillai", "2", "Beena George", "Nurse")>
-    Public Sub J5_J8_AddsAPickAndRefusesABlankOrListedOne(textBox As String, codeField As String, addButton As String, label As String,
+    Public Sub AddsAPickAndRefusesABlankOrListedOne(textBox As String, codeField As String, addButton As String, label As String,
                                                           newCode As String, newName As String, listedCode As String, listedName As String, kind As String)
         screen.Open(101)
         Dim before As List(Of String) = screen.Listed(label)
@@ -74,7 +74,7 @@ Public Class ScreenTests
     <InlineData("Meera Nair", "txtSurgeon", "hdnSurCode", "D005", "Ravi Menon", "imgAddSurgeon", "lblSurgeonName")>
     <InlineData("John Mathew", "txtAnesthesiologist", "hdnAnsCode", "D004", "Priya Das", "imgAddAns", "lblAnsName")>
     <InlineData("Anna Joseph", "txtScrubNurses", "hdnScrubNurseSlNo", "3", "Celine Varghese", "imgScrubNurse", "lblSrubNurseName")>
-    Public Sub J9_J11_RemovesASavedAndAnUnsavedOne(savedName As String, textBox As String, codeField As String, newCode As String, newName As String,
+    Public Sub RemovesASavedAndAnUnsavedOne(savedName As String, textBox As String, codeField As String, newCode As String, newName As String,
                                                    addButton As String, label As String)
         screen.Open(101)
         screen.Pick(textBox, newName, codeField, newCode)
@@ -87,7 +87,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub J12_WithoutAChiefSurgeonNothingIsStored()
+    Public Sub WithoutAChiefSurgeonNothingIsStored()
         screen.Open(101)
         Dim before As List(Of String) = Screen.StoredRows(101)
         Role("Arun Kumar").SelectByValue("NONE")
@@ -105,7 +105,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub J12_SaveStoresTheSurgeryRequestWithTheUser()
+    Public Sub SaveStoresTheSurgeryRequestWithTheUser()
         screen.Open(102, userCode:="U042")
         ClickSave()
         Assert.Equal({"Info: Data Saved Successfully"}, screen.Messages())
@@ -113,7 +113,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub J12_SaveDeletesRemovedRowsUpdatesRolesAndAddsNewOnes()
+    Public Sub SaveDeletesRemovedRowsUpdatesRolesAndAddsNewOnes()
         screen.Open(101, userCode:="U042")
         screen.ClickAndWait(DeleteButton("Meera Nair"))
         Role("John Mathew").SelectByValue("SECONDANAS")
@@ -127,7 +127,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub J12_WhenTheDatabaseRefusesThereIsAnErrorAndNothingIsStored()
+    Public Sub WhenTheDatabaseRefusesThereIsAnErrorAndNothingIsStored()
         screen.Open(102)
         screen.Pick("txtSurgeon", "Unknown Doctor", "hdnSurCode", "D999")
         screen.ClickAndWait(screen.BySuffix("imgAddSurgeon"))
@@ -137,7 +137,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub J13_AnExceptionInAHandlerIsWrittenToTheErrorLog()
+    Public Sub AnExceptionInAHandlerIsWrittenToTheErrorLog()
         Dim log As String = Path.Combine(Screen.RepositoryRoot, "src", "App_Data", "ErrorLog.txt")
         Dim before As Long = If(File.Exists(log), New FileInfo(log).Length, 0)
         screen.Open(101)
